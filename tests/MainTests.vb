@@ -31,4 +31,12 @@ Public Class MainTests
         Assert.Equal("Jallavik ADR", Caption)
     End Sub
 
+    ' A DpiAwareness that is not a whole number fails the start, read from the program's own settings
+    <Fact>
+    Public Sub StartWithDpiAwarenessHighExits1()
+        Dim Setup As New AppDomainSetup With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = Path.GetTempFileName()}
+        File.WriteAllText(Setup.ConfigurationFile, "<configuration><appSettings><add key=""DpiAwareness"" value=""high"" /></appSettings></configuration>")
+        Assert.Equal(1, AppDomain.CreateDomain("High", Nothing, Setup).ExecuteAssembly(GetType(ADRApp).Assembly.Location, {"/c"}))
+    End Sub
+
 End Class

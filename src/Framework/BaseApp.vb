@@ -1,3 +1,4 @@
+Imports System.Configuration
 Imports System.Windows.Forms
 
 Namespace Global.Jallavik.Framework.App
@@ -14,8 +15,11 @@ Namespace Global.Jallavik.Framework.App
             Return Instance
         End Function
 
+        ' Reads the settings; False when DpiAwareness is not a whole number
         Public Function Start(ByVal CmdArgs() As String) As Boolean
-            Return True
+            If Integer.TryParse(ConfigurationManager.AppSettings("DpiAwareness"), DpiAwareness) Then Return True
+            Console.Error.WriteLine("The DpiAwareness setting is not a whole number")
+            Return False
         End Function
 
         Public Function StartConsoleApplication(ByVal CmdArgs() As String) As Integer
